@@ -152,8 +152,9 @@ Public Class frmMain
             mFiles = My.Computer.FileSystem.GetFiles(PcdPartPath, FileIO.SearchOption.SearchTopLevelOnly, "*.aln")
             Dim mSplitString() As String
             For i = 0 To mFiles.Count - 1
-                ' The last path segment is the file name, so "C:\Parts\A1.aln" becomes "A1.aln".
-                mSplitString = mFiles.Item(i).Split("\"c)
+                ' The last path segment, split on the system's directory separator, is the file
+                ' name, so "C:\Parts\A1.aln" becomes "A1.aln".
+                mSplitString = mFiles.Item(i).Split(Path.DirectorySeparatorChar)
                 My.Computer.FileSystem.CopyFile(mFiles.Item(i), mTargetPath & "\" & mSplitString(mSplitString.GetUpperBound(0)))
             Next
 
