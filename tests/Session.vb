@@ -29,7 +29,7 @@ Public Class Session
     End Sub
 
     ' Runs xdotool, waiting at most 20 seconds for a window, and returns its first line of output.
-    Public Function Xdo(ByVal Args As String) As String
+    Private Function Xdo(ByVal Args As String) As String
         Dim mInfo As New ProcessStartInfo("timeout", "20 xdotool " & Args)
         mInfo.UseShellExecute = False
         mInfo.RedirectStandardOutput = True

@@ -65,7 +65,7 @@ End Class
 Public Class Commands
     Friend ReadOnly Unsaved As New List(Of Command)
 
-    Public Function Add(ByVal Type As OBTYPE, ByVal AutoPosition As Boolean) As Command
+    Public Function Add(ByVal Type As OBTYPE, ByVal Flag As Boolean) As Command
         Dim mCmd As New Command(Type)
         Unsaved.Add(mCmd)
         Return mCmd
@@ -88,12 +88,12 @@ Public Class Command
         Return mText
     End Function
 
-    Public Function SetToggleString(ByVal Index As Integer, ByVal Field As ENUM_FIELD_TYPES, ByVal TypeIndex As Integer) As Boolean
-        Toggles(Field) = Index
+    Public Function SetToggleString(ByVal Value As Integer, ByVal Field As ENUM_FIELD_TYPES, ByVal Index As Integer) As Boolean
+        Toggles(Field) = Value
         Return True
     End Function
 
-    Public Function PutText(ByVal Text As String, ByVal Field As ENUM_FIELD_TYPES, ByVal TypeIndex As Integer) As Boolean
+    Public Function PutText(ByVal Text As String, ByVal Field As ENUM_FIELD_TYPES, ByVal Index As Integer) As Boolean
         Texts(Field) = Text
         Return True
     End Function
