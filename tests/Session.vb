@@ -50,8 +50,9 @@ Public Class Session
     End Function
 
     Public Sub Click(ByVal Pattern As String, Optional ByVal X As Integer = 10, Optional ByVal Y As Integer = 10)
-        Assert.NotEqual("", WaitWindow(Pattern))
-        Xdo("search --onlyvisible --name """ & Pattern & """ mousemove --window %1 " & X & " " & Y & " click 1")
+        Dim mWindow As String = WaitWindow(Pattern)
+        Assert.NotEqual("", mWindow)
+        Xdo("mousemove --window " & mWindow & " " & X & " " & Y & " click 1")
         Threading.Thread.Sleep(500)
     End Sub
 

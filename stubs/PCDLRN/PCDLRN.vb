@@ -43,7 +43,7 @@ Public Class PartProgram
     ' The folder, with a trailing backslash as the measuring program gives it.
     Public ReadOnly Property Path As String
         Get
-            Return IO.Path.GetDirectoryName(FullName) & ""
+            Return IO.Path.GetDirectoryName(FullName) & "\"
         End Get
     End Property
 
