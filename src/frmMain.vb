@@ -192,7 +192,7 @@ Public Class frmMain
                 Else
                     .SelectedPath = My.Settings.sMainTargetPath
                 End If
-                .ShowDialog()
+                If .ShowDialog() <> DialogResult.OK Then Exit Sub
                 mTargetPath = .SelectedPath
                 My.Settings.sMainTargetPath = .SelectedPath
                 My.Settings.Save()

@@ -18,4 +18,17 @@ Public Class ExternalCommandTests
                             Function(l) l.StartsWith("EXTERNAL_COMMAND ") AndAlso l.EndsWith("SaveSession.exe /" & mChosen))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub WritesNoCommandWhenTheFolderDialogIsCancelled()
+        Using mRun As New Session()
+            mRun.Start()
+            mRun.Click("^Create external co&mmand$")
+            mRun.Click("^Cancel$")
+            mRun.TypePartNumber("6")
+            mRun.Click("^&Save session$")
+            Assert.True(mRun.Ended())
+            Assert.Equal({"PART PROGRAM"}, File.ReadAllLines(Path.Combine(mRun.Parts, "Part_6", "P1.prg")))
+        End Using
+    End Sub
 End Class
